@@ -199,7 +199,6 @@ Partial Public Class Form1
     '
     '
     '------------------------------------------------------------------------------
-    Private Const library_header As String = "Jalsalio Zoom PS-04 Library File ver 1.0"
     'library_size is the size of one block of library data
     Private Const lib_size As Integer = 999
     ''' <summary>
