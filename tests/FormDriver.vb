@@ -21,18 +21,19 @@ Public MustInherit Class FormDriver
     ''' <summary>Shows a new Form1; with no LIBRARY.PS04LIB in the folder its message is answered OK.</summary>
     Protected Sub Start()
         Form = New Form1()
-        Answer("OK", AddressOf Form.Show)
+        Answer(AddressOf Form.Show, "OK")
     End Sub
 
     Protected Sub LoadProject(ByVal file As String)
         Form.tbProject_filename.Text = file
-        Answer("OK", AddressOf Form.btLoad.PerformClick)
+        Answer(AddressOf Form.btLoad.PerformClick, "OK")
     End Sub
 
-    ''' <summary>Runs action and presses the button named answer on each message box it opens.</summary>
-    Protected Sub Answer(ByVal answer As String, ByVal action As Action)
+    ''' <summary>Runs action and presses the buttons named answers, in turn, on the message boxes it opens.</summary>
+    Protected Sub Answer(ByVal action As Action, ByVal ParamArray answers As String())
+        Dim queue As New Queue(Of String)(answers)
         Dim timer As New Timer With {.Interval = 20}
-        AddHandler timer.Tick, Sub() Press(answer)
+        AddHandler timer.Tick, Sub() If queue.Count > 0 AndAlso Press(queue.Peek()) Then queue.Dequeue()
         timer.Start()
         Try
             action()
@@ -41,16 +42,17 @@ Public MustInherit Class FormDriver
         End Try
     End Sub
 
-    Protected Sub Press(ByVal answer As String)
+    Protected Function Press(ByVal answer As String) As Boolean
         For Each box As Form In Application.OpenForms
             If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible AndAlso box.DialogResult = DialogResult.None Then
                 Messages.Add(box.Text & ": " & CStr(Field(box, "msgbox_text")))
                 For Each button As Button In CType(Field(box, "buttons"), Button())
-                    If button IsNot Nothing AndAlso button.Text = answer Then button.PerformClick() : Return
+                    If button IsNot Nothing AndAlso button.Text = answer Then button.PerformClick() : Return True
                 Next
             End If
         Next
-    End Sub
+        Return False
+    End Function
 
     Private Shared Function Field(ByVal box As Form, ByVal name As String) As Object
         Return box.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)

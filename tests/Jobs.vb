@@ -141,9 +141,9 @@ Public Class Jobs
         Form.tbLibrary_filename.Text = "mine.PS04LIB"
         Form.btLIBsave.PerformClick()
         Assert.Equal("Saved Fabrikam PS-04 Library file: '" & Path.Combine(Folder, "mine.PS04LIB") & "'", Form.labStatus.Text)
-        Answer("Yes", AddressOf Form.btLIBnew.PerformClick)
+        Answer(AddressOf Form.btLIBnew.PerformClick, "Yes")
         Assert.Equal({" 001: EMPTY "}, Items(Form.lbLIB))
-        Answer("Yes", AddressOf Form.btLIBload.PerformClick)
+        Answer(AddressOf Form.btLIBload.PerformClick, "Yes")
         Assert.Equal({" 001: EMPTY ", " 002: GTR03 "}, Items(Form.lbLIB))
         Form.lbLIB.SelectedIndex = 1
         Assert.Equal("from slot 3", Form.tbPatch_comment.Text)
@@ -191,7 +191,7 @@ Public Class Jobs
 
     <Fact> Sub About_ShowsTheRelease()
         Start()
-        Answer("OK", AddressOf Form.btAbout.PerformClick)
+        Answer(AddressOf Form.btAbout.PerformClick, "OK")
         Assert.Contains("Release version: 1.1 build 10   Release date: 21.2.2005", Messages.Last())
     End Sub
 
