@@ -134,6 +134,7 @@ Public Class ErrorPaths
         Form.btLIBinsert.PerformClick()
         Assert.Equal({" 001: GTR02 ", " 002: EMPTY "}, Items(Form.lbLIB))
         Assert.Equal(1, Form.lbLIB.SelectedIndex)
+        Assert.Equal("Default EMPTY patch - type GTR", Form.tbPatch_comment.Text)
         Assert.Equal(3, Form.lbGTR.SelectedIndex)
         Form.cbInsert.Checked = False
         Form.btLIBinsert.PerformClick()
