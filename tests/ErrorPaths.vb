@@ -2,10 +2,6 @@
 Public Class ErrorPaths
     Inherits FormDriver
 
-    Private Function ProjectLists() As String()()
-        Return {Form.lbGTR, Form.lbMIC, Form.lbLINE, Form.lbDUAL, Form.lbMAST, Form.lbSR}.Select(AddressOf Items).ToArray()
-    End Function
-
     ' Project file
 
     <Fact> Sub RejectedProjectFile_LeavesTheListsAsTheyWere()

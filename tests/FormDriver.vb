@@ -67,6 +67,10 @@ Public MustInherit Class FormDriver
         Return list.Items.Cast(Of String)().ToArray()
     End Function
 
+    Protected Function ProjectLists() As String()()
+        Return {Form.lbGTR, Form.lbMIC, Form.lbLINE, Form.lbDUAL, Form.lbMAST, Form.lbSR}.Select(AddressOf Items).ToArray()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Dispose()
         Environment.CurrentDirectory = Path.GetTempPath()

@@ -118,7 +118,7 @@ Public Class Jobs
         Form.tbPatch_name.Text = "LAST"
         Leave(Form.tbPatch_name)
         Form.btUP.PerformClick()
-        Dim before = {Form.lbGTR, Form.lbMIC, Form.lbLINE, Form.lbDUAL, Form.lbMAST, Form.lbSR}.Select(AddressOf Items).ToArray()
+        Dim before = ProjectLists()
         Form.tbProject_filename.Text = "PRJECT02.INI"
         Form.btSave.PerformClick()
         Dim saved = Path.Combine(Folder, "PRJECT02.INI")
@@ -127,7 +127,7 @@ Public Class Jobs
         Start()
         LoadProject(saved)
         Assert.Equal(" 18: LAST  ", Form.lbMAST.Items(18))
-        Assert.Equal(before, {Form.lbGTR, Form.lbMIC, Form.lbLINE, Form.lbDUAL, Form.lbMAST, Form.lbSR}.Select(AddressOf Items).ToArray())
+        Assert.Equal(before, ProjectLists())
     End Sub
 
     <Fact> Sub Library_SaveNewAndLoadBack()
