@@ -86,8 +86,8 @@ Partial Public Class Form1
                         refresh_LIB()
                         ' Keeps the same position, or steps back one when the last row was
                         ' removed. Example: with 5 patches, deleting index 4 leaves 4, so index 3
-                        ' is selected. Deleting the only patch gives -1, which clears the
-                        ' selection.
+                        ' is selected. Deleting the only patch gives -1: nothing is selected, and
+                        ' the library is unselected after the Select.
                         If libSELindex < libGTRnr Then
                             lbLIB.SelectedIndex = libSELindex
                         Else
@@ -235,6 +235,7 @@ Partial Public Class Form1
                 Case Else
 
             End Select
+            If lbLIB.SelectedIndex < 0 Then libSELECTED = False
         End If
     End Sub
 

@@ -120,6 +120,9 @@ Public Class ErrorPaths
         Form.btLIBdelete.PerformClick()
         Assert.Empty(Form.lbLIB.Items)
         Assert.Equal("Patch Library: GTR ( 0 )", Form.gbLIB.Text)
+        Form.btLIBinsert.PerformClick()
+        Assert.Equal({" 001: GTR00 "}, Items(Form.lbLIB))
+        Assert.Equal("Patch Library: GTR ( 1 )", Form.gbLIB.Text)
     End Sub
 
     <Fact> Sub PutToLib_InsertsBeforeThePickedEntryOrOverwritesIt()
