@@ -132,7 +132,7 @@ Partial Public Class Form1
         Me.lbMIC.ItemHeight = 14
         Me.lbMIC.Location = New System.Drawing.Point(163, 35)
         Me.lbMIC.Name = "lbMIC"
-        Me.lbMIC.Size = New System.Drawing.Size(of_effINS_current_nr, 422)
+        Me.lbMIC.Size = New System.Drawing.Size(80, 422)
         Me.lbMIC.TabIndex = 2
         '
         'laLINE
@@ -152,7 +152,7 @@ Partial Public Class Form1
         Me.lbLINE.ItemHeight = 14
         Me.lbLINE.Location = New System.Drawing.Point(242, 35)
         Me.lbLINE.Name = "lbLINE"
-        Me.lbLINE.Size = New System.Drawing.Size(of_effINS_current_nr, 422)
+        Me.lbLINE.Size = New System.Drawing.Size(80, 422)
         Me.lbLINE.TabIndex = 3
         '
         'laDUAL
@@ -172,7 +172,7 @@ Partial Public Class Form1
         Me.lbDUAL.ItemHeight = 14
         Me.lbDUAL.Location = New System.Drawing.Point(321, 35)
         Me.lbDUAL.Name = "lbDUAL"
-        Me.lbDUAL.Size = New System.Drawing.Size(of_effINS_current_nr, 422)
+        Me.lbDUAL.Size = New System.Drawing.Size(80, 422)
         Me.lbDUAL.TabIndex = 4
         '
         'laMAST
@@ -192,7 +192,7 @@ Partial Public Class Form1
         Me.lbMAST.ItemHeight = 14
         Me.lbMAST.Location = New System.Drawing.Point(400, 35)
         Me.lbMAST.Name = "lbMAST"
-        Me.lbMAST.Size = New System.Drawing.Size(of_effINS_current_nr, 282)
+        Me.lbMAST.Size = New System.Drawing.Size(80, 282)
         Me.lbMAST.TabIndex = 5
         '
         'laSR
@@ -350,7 +350,7 @@ Partial Public Class Form1
         Me.btLIBdelete.Enabled = False
         Me.btLIBdelete.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btLIBdelete.Image = CType(resources.GetObject("btLIBdelete.Image"), System.Drawing.Image)
-        Me.btLIBdelete.Location = New System.Drawing.Point(of_effINS_current_nr, 318)
+        Me.btLIBdelete.Location = New System.Drawing.Point(80, 318)
         Me.btLIBdelete.Name = "btLIBdelete"
         Me.btLIBdelete.Size = New System.Drawing.Size(21, 20)
         Me.btLIBdelete.TabIndex = 10
