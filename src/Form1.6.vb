@@ -75,67 +75,77 @@ Partial Public Class Form1
             br = New BinaryReader(fs)
 
 
-            ' ReadString reads the length-prefixed string written by bw.Write(stString).
-            st = br.ReadString()
-            If Not (Mid(st, 1, Len(library_header)) = library_header) Then
-                MsgBox("Not valid Fabrikam PS-04 library file:" & vbCrLf & vbCrLf & "'" & stFilename & "'", MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Error!")
-                labStatus.Text = "Error loading Fabrikam PS-04 Library file '" & stFilename & "'"
-                ' Both streams are closed before the early exit so the file is not left open.
+            ' A file that ends early or holds a count past lib_size fails in a read below; it is
+            ' reported like a bad header and the library falls back to the defaults.
+            Try
+                ' ReadString reads the length-prefixed string written by bw.Write(stString).
+                st = br.ReadString()
+                If Not (Mid(st, 1, Len(library_header)) = library_header) Then
+                    MsgBox("Not valid Fabrikam PS-04 library file:" & vbCrLf & vbCrLf & "'" & stFilename & "'", MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Error!")
+                    labStatus.Text = "Error loading Fabrikam PS-04 Library file '" & stFilename & "'"
+                    ' Both streams are closed before the early exit so the file is not left open.
+                    br.Close()
+                    fs.Close()
+                    Exit Sub
+                End If
+                ' The counts come from these Int32 fields, not from the text in the header string.
+                libGTRnr = br.ReadInt32
+                libMICnr = br.ReadInt32
+                libLINEnr = br.ReadInt32
+                libDUALnr = br.ReadInt32
+                libMASTnr = br.ReadInt32
+                libSRnr = br.ReadInt32
+
+                ' Consumes the "*" separator string written after the counts.
+                st = br.ReadString()
+                ' Each row is 100 raw bytes (24 for SR) followed by its length-prefixed comment.
+                For i = 0 To libGTRnr - 1
+                    For n = 1 To 100
+                        libGTR(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(0, i) = br.ReadString()
+                Next i
+                For i = 0 To libMICnr - 1
+                    For n = 1 To 100
+                        libMIC(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(1, i) = br.ReadString()
+                Next i
+                For i = 0 To libLINEnr - 1
+                    For n = 1 To 100
+                        libLINE(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(2, i) = br.ReadString()
+                Next i
+                For i = 0 To libDUALnr - 1
+                    For n = 1 To 100
+                        libDUAL(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(3, i) = br.ReadString()
+                Next i
+                For i = 0 To libMASTnr - 1
+                    For n = 1 To 100
+                        libMAST(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(4, i) = br.ReadString()
+                Next i
+                For i = 0 To libSRnr - 1
+                    For n = 1 To 24
+                        libSR(i, n) = br.ReadByte()
+                    Next n
+                    libCOMM(5, i) = br.ReadString()
+                Next i
                 br.Close()
                 fs.Close()
-                Exit Sub
-            End If
-            ' The counts come from these Int32 fields, not from the text in the header string.
-            libGTRnr = br.ReadInt32
-            libMICnr = br.ReadInt32
-            libLINEnr = br.ReadInt32
-            libDUALnr = br.ReadInt32
-            libMASTnr = br.ReadInt32
-            libSRnr = br.ReadInt32
-
-            ' Consumes the "*" separator string written after the counts.
-            st = br.ReadString()
-            ' Each row is 100 raw bytes (24 for SR) followed by its length-prefixed comment.
-            For i = 0 To libGTRnr - 1
-                For n = 1 To 100
-                    libGTR(i, n) = br.ReadByte()
-                Next n
-                libCOMM(0, i) = br.ReadString()
-            Next i
-            For i = 0 To libMICnr - 1
-                For n = 1 To 100
-                    libMIC(i, n) = br.ReadByte()
-                Next n
-                libCOMM(1, i) = br.ReadString()
-            Next i
-            For i = 0 To libLINEnr - 1
-                For n = 1 To 100
-                    libLINE(i, n) = br.ReadByte()
-                Next n
-                libCOMM(2, i) = br.ReadString()
-            Next i
-            For i = 0 To libDUALnr - 1
-                For n = 1 To 100
-                    libDUAL(i, n) = br.ReadByte()
-                Next n
-                libCOMM(3, i) = br.ReadString()
-            Next i
-            For i = 0 To libMASTnr - 1
-                For n = 1 To 100
-                    libMAST(i, n) = br.ReadByte()
-                Next n
-                libCOMM(4, i) = br.ReadString()
-            Next i
-            For i = 0 To libSRnr - 1
-                For n = 1 To 24
-                    libSR(i, n) = br.ReadByte()
-                Next n
-                libCOMM(5, i) = br.ReadString()
-            Next i
-            br.Close()
-            fs.Close()
-            labStatus.Text = "Loaded Fabrikam PS-04 Library file: '" & stFilename & "'"
-            library_Loaded = True
+                labStatus.Text = "Loaded Fabrikam PS-04 Library file: '" & stFilename & "'"
+                library_Loaded = True
+            Catch ex As Exception
+                br.Close()
+                fs.Close()
+                MsgBox("Not valid Fabrikam PS-04 library file:" & vbCrLf & vbCrLf & "'" & stFilename & "'", MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Error!")
+                labStatus.Text = "Error loading Fabrikam PS-04 Library file '" & stFilename & "'"
+                default_library_patches()
+            End Try
         Else
             ' library_Loaded separates the first load from later ones. A missing file on the first
             ' load keeps the in-memory library and sets the flag, so later failures show the other

@@ -99,6 +99,21 @@ Public Class ErrorPaths
         Assert.StartsWith("Error!: Fabrikam Library File doesn't exist:", Messages.Last())
     End Sub
 
+    <Fact> Sub TruncatedLibraryFile_SaysSoReleasesItAndUsesTheDefaults()
+        Using w As New BinaryWriter(File.Create("LIBRARY.PS04LIB"))
+            w.Write("Fabrikam Zoom PS-04 Library File ver 1.0")
+            For Each count In {2, 1, 1, 1, 1, 1} : w.Write(count) : Next
+            w.Write("*")
+            w.Write(New Byte(149) {})
+        End Using
+        Start()
+        Assert.StartsWith("Error!: Not valid Fabrikam PS-04 library file:", Messages.Single())
+        Assert.Equal("Error loading Fabrikam PS-04 Library file 'LIBRARY.PS04LIB'", Form.labStatus.Text)
+        File.Open("LIBRARY.PS04LIB", FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+        LoadProject(Stub)
+        Assert.Equal({" 001: EMPTY "}, Items(Form.lbLIB))
+    End Sub
+
     <Fact> Sub SaveOverAnExistingLibrary_AsksFirst()
         File.WriteAllText("mine.PS04LIB", "old")
         Start()
