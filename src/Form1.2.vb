@@ -380,7 +380,7 @@ Partial Public Class Form1
         Me.btAbout.Location = New System.Drawing.Point(407, 430)
         Me.btAbout.Name = "btAbout"
         Me.btAbout.Size = New System.Drawing.Size(240, 25)
-        Me.btAbout.TabIndex = lib_size
+        Me.btAbout.TabIndex = 999
         Me.btAbout.Text = "ABOUT"
         '
         'labLIB
@@ -512,7 +512,7 @@ Partial Public Class Form1
         Me.pbMAST.Location = New System.Drawing.Point(5, 475)
         Me.pbMAST.Name = "pbMAST"
         Me.pbMAST.Size = New System.Drawing.Size(450, 36)
-        Me.pbMAST.TabIndex = of_Project_protected
+        Me.pbMAST.TabIndex = 48
         Me.pbMAST.TabStop = False
         '
         'pbDUAL
