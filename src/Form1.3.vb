@@ -20,7 +20,7 @@ Partial Public Class Form1
     ''' load error message stays visible.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = "Jalsalio Zoom PS-04 PatchO   1.1 build 10"
+        Me.Text = release_name & release_ver
         Me.cbDebug.Checked = False
         Me.tbProject_filename.Text = Project_FileName
         Me.tbLibrary_filename.Text = Library_FileName

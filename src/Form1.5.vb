@@ -251,7 +251,7 @@ Partial Public Class Form1
         msg = msg + "Jalsalio PatchO  - PATCH ORGANIZER for Zoom PS-04 by John Doe, 2005" & vbCrLf
         msg = msg + "~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~" & vbCrLf
         msg = msg + "" & vbCrLf
-        msg = msg + "Release version: 1.1 build 10   Release date: 21.2.2005" & vbCrLf
+        msg = msg + "Release version: " & release_ver & "   Release date: " & release_date & vbCrLf
         msg = msg + "" & vbCrLf
         msg = msg + "" & vbCrLf
         msg = msg + "This software is provided as 'Pick-a-ware' - You can try it freely for 3 days and" & vbCrLf

@@ -200,7 +200,7 @@ Partial Public Class Form1
             stString = stString & " MAST:" & Format(libMASTnr, "00#")
             stString = stString & " SR:" & Format(libSRnr, "00#") & " "
             stString = stString & "****************"
-            stString = stString & "PatchO version: 1.1 build 10"
+            stString = stString & "PatchO version: " & release_ver
             stString = stString & "*"
 
             bw.Write(stString)
