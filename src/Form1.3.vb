@@ -426,8 +426,8 @@ Partial Public Class Form1
                     End If
 
                 Case "MIC" ' MIC EFFECT
-                    ' 29 is the last slot index for MIC, so the list holds slots 0 to 29.
-                    If (effSEL < 29) Then ' jeżeli nie na końcu listy
+                    ' nMIC = 29 is the last slot index, so the list holds slots 0 to 29.
+                    If (effSEL < nMIC) Then ' jeżeli nie na końcu listy
                         svar = effMICCOMM(effSEL + 1)
                         effMICCOMM(effSEL + 1) = effMICCOMM(effSEL)
                         effMICCOMM(effSEL) = svar
@@ -442,7 +442,7 @@ Partial Public Class Form1
                     End If
 
                 Case "LINE" ' LINE EFFECTS
-                    If (effSEL < 29) Then ' jeżeli nie na końcu listy
+                    If (effSEL < nLINE) Then ' jeżeli nie na końcu listy
                         svar = effLINECOMM(effSEL + 1)
                         effLINECOMM(effSEL + 1) = effLINECOMM(effSEL)
                         effLINECOMM(effSEL) = svar
@@ -457,7 +457,7 @@ Partial Public Class Form1
                     End If
 
                 Case "DUAL" ' DUAL EFFECTS
-                    If (effSEL < 29) Then ' jeżeli nie na końcu listy
+                    If (effSEL < nDUAL) Then ' jeżeli nie na końcu listy
                         svar = effDUALCOMM(effSEL + 1)
                         effDUALCOMM(effSEL + 1) = effDUALCOMM(effSEL)
                         effDUALCOMM(effSEL) = svar

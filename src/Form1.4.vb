@@ -244,7 +244,7 @@ Partial Public Class Form1
                     Next
                     effMICCOMM(effSEL) = libCOMM(1, libSEL)
                     'UPDATE EFFECTS LISTBOX
-                    If effSEL < 29 And cbAdvance.Checked = True Then
+                    If effSEL < nMIC And cbAdvance.Checked = True Then
                         effSEL = effSEL + 1
                     End If
                     lbMIC.SelectedIndex = effSEL
@@ -259,7 +259,7 @@ Partial Public Class Form1
                     Next
                     effLINECOMM(effSEL) = libCOMM(2, libSEL)
                     'UPDATE EFFECTS LISTBOX
-                    If effSEL < 29 And cbAdvance.Checked = True Then
+                    If effSEL < nLINE And cbAdvance.Checked = True Then
                         effSEL = effSEL + 1
                     End If
                     lbLINE.SelectedIndex = effSEL
@@ -274,7 +274,7 @@ Partial Public Class Form1
                     Next
                     effDUALCOMM(effSEL) = libCOMM(3, libSEL)
                     'UPDATE EFFECTS LISTBOX
-                    If effSEL < 29 And cbAdvance.Checked = True Then
+                    If effSEL < nDUAL And cbAdvance.Checked = True Then
                         effSEL = effSEL + 1
                     End If
                     lbDUAL.SelectedIndex = effSEL
@@ -422,7 +422,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(1, libSEL) = effMICCOMM(lbMIC.SelectedIndex)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nMIC Then
                             effSEL = effSEL + 1
                             lbMIC.SelectedIndex = effSEL
                         End If
@@ -437,7 +437,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(1, libMICnr - 1) = effMICCOMM(effSEL)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nMIC Then
                             effSEL = effSEL + 1
                             lbMIC.SelectedIndex = effSEL
                         End If
@@ -462,7 +462,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(2, libSEL) = effLINECOMM(lbLINE.SelectedIndex)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nLINE Then
                             effSEL = effSEL + 1
                             lbLINE.SelectedIndex = effSEL
                         End If
@@ -477,7 +477,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(2, libLINEnr - 1) = effLINECOMM(effSEL)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nLINE Then
                             effSEL = effSEL + 1
                             lbLINE.SelectedIndex = effSEL
                         End If
@@ -502,7 +502,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(3, libSEL) = effDUALCOMM(lbDUAL.SelectedIndex)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nDUAL Then
                             effSEL = effSEL + 1
                             lbDUAL.SelectedIndex = effSEL
                         End If
@@ -517,7 +517,7 @@ Partial Public Class Form1
                         Next
                         refresh_LIB()
                         libCOMM(3, libDUALnr - 1) = effDUALCOMM(effSEL)
-                        If cbAdvance.Checked And effSEL < 29 Then
+                        If cbAdvance.Checked And effSEL < nDUAL Then
                             effSEL = effSEL + 1
                             lbDUAL.SelectedIndex = effSEL
                         End If

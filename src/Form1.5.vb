@@ -352,7 +352,7 @@ Partial Public Class Form1
         lbMIC.Items.Clear() 'clear listbox
 
         'add effects
-        For i = 0 To 29
+        For i = 0 To nMIC
             'first data byte in adress eff= 94
             bufs = ""
             bufs = Format(i, "0#") + ": "
@@ -379,7 +379,7 @@ Partial Public Class Form1
         lbLINE.Items.Clear() 'clear listbox
 
         'add effects
-        For i = 0 To 29
+        For i = 0 To nLINE
             'first data byte in adress eff= 94
             bufs = ""
             bufs = Format(i, "0#") + ": "
@@ -406,7 +406,7 @@ Partial Public Class Form1
         lbDUAL.Items.Clear() 'clear listbox
 
         'add effects
-        For i = 0 To 29
+        For i = 0 To nDUAL
             'first data byte in adress eff= 94
             bufs = ""
             bufs = Format(i, "0#") + ": "
@@ -599,7 +599,7 @@ Partial Public Class Form1
 
         bufst = ""
         ' 20481 elements, indices 0..20480. Only 0..20479 are filled.
-        ReDim bufp(20480)
+        ReDim bufp(project_filesize)
 
         If IO.File.Exists(stFilename) Then
             Dim FileStream As New IO.FileStream(stFilename, IO.FileMode.Open, IO.FileAccess.Read)
@@ -607,7 +607,7 @@ Partial Public Class Form1
             labStatus.Text = "Loading Project file " & stFilename & " (size:" & Str(bufproject.Length) & ")"
 
             '*********************************************************
-            If bufproject.Length <> 20480 Then
+            If bufproject.Length <> project_filesize Then
                 project_fileok = False
                 binRead.Close()
                 FileStream.Close()
@@ -639,7 +639,7 @@ Partial Public Class Form1
                 Me.labStatus.Text += "   Load a valid Zoom PS-04 project file!"
             Else
                 ' Expects project to be sized for indices 0..20479.
-                For offset = 0 To 20479
+                For offset = 0 To project_filesize - 1
                     project(offset) = bufp(offset)
                 Next offset
                 Me.labStatus.Text = "Loaded PS-04 Project file: '" & stFilename & "'"
@@ -699,7 +699,7 @@ Partial Public Class Form1
             Dim binWrite As New IO.BinaryWriter(FileStream)
             '    make a new file binary data access dealer for our strem
             'write all project data
-            For offset = 0 To 20479 'One project consists of this many bytes
+            For offset = 0 To project_filesize - 1 'One project consists of this many bytes
                 binWrite.Write(project(offset))
             Next offset
             binWrite.Close()
@@ -714,14 +714,14 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The bounds match the eff arrays: 0..nGTR, 0..29 three times, 0..nMAST and 0..nSR.
+    ''' The bounds match the eff arrays: 0..nGTR, 0..nMIC, 0..nLINE, 0..nDUAL, 0..nMAST and 0..nSR.
     ''' </summary>
     Public Sub clear_project_comments()
         'clear all comments in the active project
         For n = 0 To nGTR : effGTRCOMM(n) = "" : Next n
-        For n = 0 To 29 : effMICCOMM(n) = "" : Next n
-        For n = 0 To 29 : effLINECOMM(n) = "" : Next n
-        For n = 0 To 29 : effDUALCOMM(n) = "" : Next n
+        For n = 0 To nMIC : effMICCOMM(n) = "" : Next n
+        For n = 0 To nLINE : effLINECOMM(n) = "" : Next n
+        For n = 0 To nDUAL : effDUALCOMM(n) = "" : Next n
         For n = 0 To nMAST : effMASTCOMM(n) = "" : Next n
         For n = 0 To nSR : effSRCOMM(n) = "" : Next n
     End Sub
@@ -758,7 +758,7 @@ Partial Public Class Form1
 
         'MIC project patches
         offset = of_effMIC
-        For eff = 0 To 29
+        For eff = 0 To nMIC
             For n = 1 To 100
                 effMIC(eff, n) = project(offset) : offset = offset + 1
             Next n
@@ -766,7 +766,7 @@ Partial Public Class Form1
 
         'LINE project patches
         offset = of_effLINE
-        For eff = 0 To 29
+        For eff = 0 To nLINE
             For n = 1 To 100
                 effLINE(eff, n) = project(offset) : offset = offset + 1
             Next n
@@ -774,7 +774,7 @@ Partial Public Class Form1
 
         'DUAL project patches
         offset = of_effDUAL
-        For eff = 0 To 29
+        For eff = 0 To nDUAL
             For n = 1 To 100
                 effDUAL(eff, n) = project(offset) : offset = offset + 1
             Next n
@@ -828,7 +828,7 @@ Partial Public Class Form1
 
         'MIC project patches
         offset = of_effMIC
-        For eff = 0 To 29
+        For eff = 0 To nMIC
             For n = 1 To 100
                 project(offset) = effMIC(eff, n) : offset = offset + 1
             Next n
@@ -836,7 +836,7 @@ Partial Public Class Form1
 
         'LINE project patches
         offset = of_effLINE
-        For eff = 0 To 29
+        For eff = 0 To nLINE
             For n = 1 To 100
                 project(offset) = effLINE(eff, n) : offset = offset + 1
             Next n
@@ -844,7 +844,7 @@ Partial Public Class Form1
 
         'DUAL project patches
         offset = of_effDUAL
-        For eff = 0 To 29
+        For eff = 0 To nDUAL
             For n = 1 To 100
                 project(offset) = effDUAL(eff, n) : offset = offset + 1
             Next n

@@ -14,11 +14,11 @@ Partial Public Class Form1
     ' handle selection and displaying
 
     Public Sub sel_LINE()
-        laSR.BorderStyle = 0
+        laSR.BorderStyle = BorderStyle.None
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laSR2.BorderStyle = 0
+        laSR2.BorderStyle = BorderStyle.None
         laSR2.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laINSERT.BorderStyle = 1
+        laINSERT.BorderStyle = BorderStyle.FixedSingle
         laINSERT.BackColor = Color.White
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         laGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -26,12 +26,12 @@ Partial Public Class Form1
         laLINE.BackColor = Color.White
         laDUAL.BackColor = Color.FromKnownColor(KnownColor.Control)
         laMAST.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laGTR.BorderStyle = 0
-        laMIC.BorderStyle = 0
-        laLINE.BorderStyle = 1
-        laDUAL.BorderStyle = 0
-        laMAST.BorderStyle = 0
-        laSR.BorderStyle = 0
+        laGTR.BorderStyle = BorderStyle.None
+        laMIC.BorderStyle = BorderStyle.None
+        laLINE.BorderStyle = BorderStyle.FixedSingle
+        laDUAL.BorderStyle = BorderStyle.None
+        laMAST.BorderStyle = BorderStyle.None
+        laSR.BorderStyle = BorderStyle.None
         lbSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbMIC.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -60,11 +60,11 @@ Partial Public Class Form1
     End Sub
 
     Public Sub sel_DUAL()
-        laSR.BorderStyle = 0
+        laSR.BorderStyle = BorderStyle.None
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laSR2.BorderStyle = 0
+        laSR2.BorderStyle = BorderStyle.None
         laSR2.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laINSERT.BorderStyle = 1
+        laINSERT.BorderStyle = BorderStyle.FixedSingle
         laINSERT.BackColor = Color.White
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         laGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -72,12 +72,12 @@ Partial Public Class Form1
         laLINE.BackColor = Color.FromKnownColor(KnownColor.Control)
         laDUAL.BackColor = Color.White
         laMAST.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laGTR.BorderStyle = 0
-        laMIC.BorderStyle = 0
-        laLINE.BorderStyle = 0
-        laDUAL.BorderStyle = 1
-        laMAST.BorderStyle = 0
-        laSR.BorderStyle = 0
+        laGTR.BorderStyle = BorderStyle.None
+        laMIC.BorderStyle = BorderStyle.None
+        laLINE.BorderStyle = BorderStyle.None
+        laDUAL.BorderStyle = BorderStyle.FixedSingle
+        laMAST.BorderStyle = BorderStyle.None
+        laSR.BorderStyle = BorderStyle.None
         lbSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbMIC.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -100,11 +100,11 @@ Partial Public Class Form1
     End Sub
 
     Public Sub sel_MAST()
-        laSR.BorderStyle = 0
+        laSR.BorderStyle = BorderStyle.None
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laSR2.BorderStyle = 0
+        laSR2.BorderStyle = BorderStyle.None
         laSR2.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laINSERT.BorderStyle = 1
+        laINSERT.BorderStyle = BorderStyle.FixedSingle
         laINSERT.BackColor = Color.White
         laSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         laGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -112,12 +112,12 @@ Partial Public Class Form1
         laLINE.BackColor = Color.FromKnownColor(KnownColor.Control)
         laDUAL.BackColor = Color.FromKnownColor(KnownColor.Control)
         laMAST.BackColor = Color.White
-        laGTR.BorderStyle = 0
-        laMIC.BorderStyle = 0
-        laLINE.BorderStyle = 0
-        laDUAL.BorderStyle = 0
-        laMAST.BorderStyle = 1
-        laSR.BorderStyle = 0
+        laGTR.BorderStyle = BorderStyle.None
+        laMIC.BorderStyle = BorderStyle.None
+        laLINE.BorderStyle = BorderStyle.None
+        laDUAL.BorderStyle = BorderStyle.None
+        laMAST.BorderStyle = BorderStyle.FixedSingle
+        laSR.BorderStyle = BorderStyle.None
         lbSR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbMIC.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -143,23 +143,23 @@ Partial Public Class Form1
     Public Sub sel_SR()
         ' SR is the only group that frames and whitens laSR and laSR2 and clears laINSERT; every
         ' other sel_ routine does the reverse.
-        laSR.BorderStyle = 1
+        laSR.BorderStyle = BorderStyle.FixedSingle
         laSR.BackColor = Color.White
-        laSR2.BorderStyle = 1
+        laSR2.BorderStyle = BorderStyle.FixedSingle
         laSR2.BackColor = Color.White
-        laINSERT.BorderStyle = 0
+        laINSERT.BorderStyle = BorderStyle.None
         laINSERT.BackColor = Color.FromKnownColor(KnownColor.Control)
         laGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
         laMIC.BackColor = Color.FromKnownColor(KnownColor.Control)
         laLINE.BackColor = Color.FromKnownColor(KnownColor.Control)
         laDUAL.BackColor = Color.FromKnownColor(KnownColor.Control)
         laMAST.BackColor = Color.FromKnownColor(KnownColor.Control)
-        laGTR.BorderStyle = 0
-        laMIC.BorderStyle = 0
-        laLINE.BorderStyle = 0
-        laDUAL.BorderStyle = 0
-        laMAST.BorderStyle = 0
-        laSR.BorderStyle = 1
+        laGTR.BorderStyle = BorderStyle.None
+        laMIC.BorderStyle = BorderStyle.None
+        laLINE.BorderStyle = BorderStyle.None
+        laDUAL.BorderStyle = BorderStyle.None
+        laMAST.BorderStyle = BorderStyle.None
+        laSR.BorderStyle = BorderStyle.FixedSingle
         lbSR.BackColor = Color.White
         lbGTR.BackColor = Color.FromKnownColor(KnownColor.Control)
         lbMIC.BackColor = Color.FromKnownColor(KnownColor.Control)

@@ -187,7 +187,7 @@ Partial Public Class Form1
     '
     '
     '------------------------------------------------------------------------------
-    Private project(20480) As Byte
+    Private project(project_filesize) As Byte
     Private Const project_header As String = "ZOOM PS-04 PROJECT DATA VER0001"
     'project file size 20480
     Private Const project_filesize As Integer = 20480
