@@ -103,10 +103,9 @@ Partial Public Class Form1
 
     Private Sub btLIBload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLIBload.Click
         Dim msgdec
-        ' 36 + 256 is vbYesNo + vbQuestion + vbDefaultButton2, so "No" is the default button. The
-        ' result 6 is vbYes.
-        msgdec = MsgBox("Are You sure, You want to load library file?" & vbCrLf & "You'll loose any unsaved changes in current library!", 36 + 256, "Are You Sure?")
-        If msgdec = 6 Then
+        ' DefaultButton2 makes "No" the default button.
+        msgdec = MsgBox("Are You sure, You want to load library file?" & vbCrLf & "You'll loose any unsaved changes in current library!", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Are You Sure?")
+        If msgdec = MsgBoxResult.Yes Then
             Library_FileName = Path.GetFullPath(Me.tbLibrary_filename.Text)
             load_library(Library_FileName)
             ' empty SEL_TYPE check fix

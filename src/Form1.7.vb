@@ -217,9 +217,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btLIBnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLIBnew.Click
-        ' 292 is YesNo (4) + Question (32) + DefaultButton2 (256), so No is the default and
-        ' pressing Enter does not clear the library.
-        Dim st As Object = MsgBox("Are You sure, You want to clear the library in memory?" & vbCrLf & "You'll loose any unsaved changes in current library!", 292, "Are You Sure?")
+        ' DefaultButton2 makes No the default, so pressing Enter does not clear the library.
+        Dim st As Object = MsgBox("Are You sure, You want to clear the library in memory?" & vbCrLf & "You'll loose any unsaved changes in current library!", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Are You Sure?")
         ' Only an explicit Yes clears; No or closing the dialog leaves the library untouched.
         If Not st = MsgBoxResult.Yes Then
             'do nothing
