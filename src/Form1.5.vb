@@ -675,12 +675,9 @@ Partial Public Class Form1
     ''' reach the file only if encode_project_patches ran first.
     ''' </summary>
     Public Sub save_project(ByVal stFilename As String)
-        Dim bufD As IO.FileInfo
         Dim DIALOG_result As MsgBoxResult
 
         'File Saving: Project file save
-
-        bufD = New IO.FileInfo(stFilename)
 
         If IO.File.Exists(stFilename) Then
             'if the file exists then open it for resaving or rewritting

@@ -62,7 +62,6 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub load_library(ByVal stFilename As String)
 
-        Dim fidef As FileInfo = New FileInfo(stFilename)
         Dim i As Integer
         Dim st As String
         Dim fs As FileStream
@@ -165,7 +164,6 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub save_library(ByVal stFilename As String)
 
-        Dim fidef As FileInfo = New FileInfo(stFilename)
         Dim i As Integer
         Dim res As MsgBoxResult
         'FileStream to write to the binary file.
