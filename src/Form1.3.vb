@@ -621,7 +621,7 @@ Partial Public Class Form1
     ''' characters, for example "AB" becomes "AB    ". Names of 6 or more characters give an empty
     ''' loop and are kept as typed, with no truncation here.
     ''' </summary>
-    Private Sub tbProject_name_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbProject_name.Leave
+    Private Sub tbProject_name_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbProject_name.Leave
         Project_name = Me.tbProject_name.Text
         ' The loop counter is the form-level field n, not a local variable.
         For n = 1 To 6 - Len(Project_name)

@@ -17,7 +17,7 @@ Partial Public Class Form1
     ''' Runs on Leave, so the name is stored only when focus leaves the box. Setting the padded text
     ''' here does not raise Leave again.
     ''' </summary>
-    Private Sub tbPatch_name_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPatch_name.Leave
+    Private Sub tbPatch_name_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPatch_name.Leave
         'EVERYTHING OK!!!! TOUCH ONLY IF ADDING NEW SOURCES!!!
 
         Dim i As Integer
@@ -156,7 +156,7 @@ Partial Public Class Form1
     ''' Runs on Leave. The comment is stored as typed, with no padding or length limit. Library
     ''' comments go to libCOMM rows 0 to 5 in category order GTR, MIC, LINE, DUAL, MAST, SR.
     ''' </summary>
-    Private Sub tbPatch_comment_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPatch_comment.Leave
+    Private Sub tbPatch_comment_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPatch_comment.Leave
 
         Select Case effSEL_TYPE
             Case "GTR"

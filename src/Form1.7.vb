@@ -208,7 +208,7 @@ Partial Public Class Form1
     Private Sub btTEST_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTEST.Click
     End Sub
 
-    Private Sub tbPatch_name_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPatch_name.TextChanged
+    Private Sub tbPatch_name_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPatch_name.TextChanged
 
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub tbPatch_comment_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPatch_comment.TextChanged
+    Private Sub tbPatch_comment_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPatch_comment.TextChanged
 
     End Sub
 End Class
