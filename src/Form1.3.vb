@@ -3,17 +3,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ' Effect selection
-
-    ' Project specific variables
-
-    ' Effect lists
-
-    ' Library lists
-
-    ' Other variables
-
-
     ''' <summary>
     ''' Runs default_library_patches before load_library, so whatever load_library sets is applied
     ''' after the defaults. The status is replaced only when it does not start with "Error", so a

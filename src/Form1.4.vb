@@ -1,18 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-
-#Region "Global Variables"
-
-    ' EFFECT ROM
-
-    'LIBRARY
-
-#End Region
-
-#Region "Windows Forms Designer Code"
-#End Region
-
     ''' <summary>
     ''' Runs on Leave, so the name is stored only when focus leaves the box. Setting the padded text
     ''' here does not raise Leave again.

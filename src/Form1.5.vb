@@ -1,24 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'My global variables:
-
-
-    'define global variables:
-    'loaded project effects
-
-    'loaded project effects' comments
-
-    'library of patches
-
-    'library of patches' comments
-
-    'number of patches in library
-
-    'Project file HEADER constants:
-
-    'Number of patches:
-
     'Project file OFFSET constants:
     Const of_Project_name As Integer = 52
     ''' <summary>

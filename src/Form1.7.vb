@@ -3,13 +3,7 @@ Imports System.Threading
 Imports System.Timers
 
 Partial Public Class Form1
-    INHERITS System.Windows.Forms.Form
-
-    ' define PROJECT global variables:
-
-#Region "Form1 Designer generated controls and code"
-
-#End Region
+    Inherits System.Windows.Forms.Form
 
     ' handle selection and displaying
 
