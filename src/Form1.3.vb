@@ -70,7 +70,7 @@ Partial Public Class Form1
         save_project(Project_FileName)
     End Sub
 
-    ' Load the library from the .LM4a file
+    ' Load the library from the .PS04LIB file
     Private Sub btLIBbrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLIBbrowse.Click
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Library_FileName = OpenFileDialog1.FileName
@@ -111,7 +111,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    ' Save the library to the .LM4a file
+    ' Save the library to the .PS04LIB file
     Private Sub btLIBsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLIBsave.Click
         Library_FileName = Path.GetFullPath(Me.tbLibrary_filename.Text)
         save_library(Library_FileName)
