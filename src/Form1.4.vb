@@ -35,7 +35,7 @@ Partial Public Class Form1
                     For i = 1 To 6
                         ' Name characters go to bytes 94 to 99 of the 100-byte record, one byte
                         ' per character.
-                        libGTR(libSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libGTR(libSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -43,7 +43,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6
-                        effGTR(effSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effGTR(effSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_GTR()
                 End If
@@ -51,7 +51,7 @@ Partial Public Class Form1
                 If libSELECTED Then
                     'SAVE PATCH NAME FOR CHARACTER i IN LIBRARY ITEM
                     For i = 1 To 6
-                        libMIC(libSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libMIC(libSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -59,7 +59,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6
-                        effMIC(effSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effMIC(effSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_MIC()
                 End If
@@ -67,7 +67,7 @@ Partial Public Class Form1
                 If libSELECTED Then
                     'SAVE PATCH NAME FOR CHARACTER i IN LIBRARY ITEM
                     For i = 1 To 6
-                        libLINE(libSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libLINE(libSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -75,7 +75,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6
-                        effLINE(effSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effLINE(effSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_LINE()
                 End If
@@ -83,7 +83,7 @@ Partial Public Class Form1
                 If libSELECTED Then
                     'SAVE PATCH NAME FOR CHARACTER i IN LIBRARY ITEM
                     For i = 1 To 6
-                        libDUAL(libSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libDUAL(libSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -91,7 +91,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6
-                        effDUAL(effSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effDUAL(effSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_DUAL()
                 End If
@@ -99,7 +99,7 @@ Partial Public Class Form1
                 If libSELECTED Then
                     'SAVE PATCH NAME FOR CHARACTER i IN LIBRARY ITEM
                     For i = 1 To 6
-                        libMAST(libSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libMAST(libSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -107,7 +107,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6
-                        effMAST(effSEL, 93 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effMAST(effSEL, 93 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_MAST()
                 End If
@@ -116,7 +116,7 @@ Partial Public Class Form1
                     'SAVE PATCH NAME FOR CHARACTER i IN LIBRARY ITEM
                     For i = 1 To 6
                         ' SR records keep the name at bytes 18 to 23.
-                        libSR(libSEL, 17 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        libSR(libSEL, 17 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     'NOW CALL LIBRARY DISPLAY
                     refresh_LIB()
@@ -124,7 +124,7 @@ Partial Public Class Form1
                 Else
                     'SAVE PATCH NAME FOR CHARACTER i IN EFFECTS LISTBOX
                     For i = 1 To 6 'effSR LENGTH (25)= 24+1
-                        effSR(effSEL, 17 + i) = CByte(Asc(Mid(tbPatch_name.Text, i, 1)))
+                        effSR(effSEL, 17 + i) = Asc(Mid(tbPatch_name.Text, i, 1))
                     Next
                     refresh_SR()
                 End If
